@@ -15,7 +15,7 @@ Namespace Cylaza.Mediware
         ''' </summary>
         Public Sub CheckSession()
             Dim context As HttpContext = HttpContext.Current
-            If context.Session Is Nothing OrElse String.IsNullOrEmpty(context.Session("UserCode")) Then
+            If String.IsNullOrEmpty(context.Session("UserCode")) Then
                 context.Response.Redirect(ConfigurationManager.AppSettings("LoginUrl"), True)
             End If
         End Sub
@@ -44,12 +44,10 @@ Namespace Cylaza.Mediware
         Public Sub AddToLogFile(ByVal message As String, ByVal ex As Exception, ByVal note1 As String, ByVal note2 As String)
             Dim line As New Text.StringBuilder(Date.Now.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture))
             line.Append(" ").Append(message)
-            If ex IsNot Nothing Then line.Append(" ").Append(ex.ToString().Replace(Environment.NewLine, " | "))
+            line.Append(" ").Append(ex.ToString().Replace(Environment.NewLine, " | "))
             If Not String.IsNullOrEmpty(note1) Then line.Append(" ").Append(note1)
             If Not String.IsNullOrEmpty(note2) Then line.Append(" ").Append(note2)
-            Dim folder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App_Data")
-            Directory.CreateDirectory(folder)
-            File.AppendAllText(Path.Combine(folder, ConfigurationManager.AppSettings("LogFile")), line.ToString() & Environment.NewLine)
+            File.AppendAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App_Data", ConfigurationManager.AppSettings("LogFile")), line.ToString() & Environment.NewLine)
         End Sub
 
         Public Function GetDateString(ByVal value As Object, ByVal format As String) As String
