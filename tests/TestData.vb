@@ -1,5 +1,5 @@
-Imports System.Configuration
 Imports Npgsql
+Imports Cylaza.Mediware.CAS.SqlDataLayer
 
 ''' <summary>
 ''' Each test's own rows: a store counter, supplier and user of its own, so tests never see each other's notes.
@@ -37,16 +37,10 @@ Public Class TestData
     End Sub
 
     Public Shared Sub Exec(ByVal sql As String, ByVal ParamArray parameters() As NpgsqlParameter)
-        Scalar(sql, parameters)
+        DataAccess.GetDataTable(sql, parameters)
     End Sub
 
     Public Shared Function Scalar(ByVal sql As String, ByVal ParamArray parameters() As NpgsqlParameter) As Object
-        Using connection As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
-            connection.Open()
-            Using command As New NpgsqlCommand(sql, connection)
-                command.Parameters.AddRange(parameters)
-                Return command.ExecuteScalar()
-            End Using
-        End Using
+        Return DataAccess.GetDataTable(sql, parameters).Rows(0)(0)
     End Function
 End Class
