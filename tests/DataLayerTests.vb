@@ -31,12 +31,12 @@ Public Class DataLayerTests
     Public Sub GRNList_EachFilterAppliesOnlyWhenGiven()
         Dim data As New TestData
         Dim withItem = data.AddGrn(Day)
-        TestData.Exec("INSERT INTO grn_item VALUES (" & withItem & ", 'ITEM1')")
+        TestData.AddItem("grn_item", withItem, "ITEM1")
         Dim withPo = data.AddGrn(Day, "puc_pono", "'000123'")
         Dim withNumber = data.AddGrn(Day, "pu_no", "'000077'")
         Dim other As New TestData
         Dim withSupplier = data.AddGrn(Day)
-        TestData.Exec("UPDATE grn SET suc_code = '" & other.Supplier & "' WHERE puc_slno = " & withSupplier)
+        TestData.Exec("UPDATE grn SET suc_code = @s WHERE puc_slno = @n", New Npgsql.NpgsqlParameter("s", other.Supplier), New Npgsql.NpgsqlParameter("n", withSupplier))
 
         Assert.That(Serials(Store.GetGRNList(data.Counter, Day, Day, "", "", "", ""), "PUC_SLNO"), [Is].EqualTo({withItem, withPo, withNumber, withSupplier}))
         Assert.That(Serials(Store.GetGRNList(data.Counter, Day, Day, "ITEM1", "", "", ""), "PUC_SLNO"), [Is].EqualTo({withItem}))
@@ -65,7 +65,7 @@ Public Class DataLayerTests
         data.AddTempGrn(Day.AddDays(-1))
         Dim plain = data.AddTempGrn(Day)
         Dim withItem = data.AddTempGrn(Day.AddDays(1), "gr_no, grc_pono", "'000005', '000321'")
-        TestData.Exec("INSERT INTO temp_grn_item VALUES (" & withItem & ", 'ITEM2')")
+        TestData.AddItem("temp_grn_item", withItem, "ITEM2")
         data.AddTempGrn(Day.AddDays(2))
         Dim other As New TestData
         other.AddTempGrn(Day)

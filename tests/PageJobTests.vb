@@ -53,7 +53,7 @@ Public Class PageJobTests
         data.AddGrn(Today.AddDays(-3))
         Dim plain = data.AddGrn(Today.AddDays(-2))
         Dim match = data.AddGrn(Today.AddDays(-1), "pu_no, puc_pono", "'000042', '000777'")
-        TestData.Exec("INSERT INTO grn_item VALUES (" & match & ", 'ITEM7')")
+        TestData.AddItem("grn_item", match, "ITEM7")
         Dim page = SignedIn(data)
 
         page.PostBack("btnShow", "txtFrmDate", DateText(Today.AddDays(-2)))

@@ -31,6 +31,11 @@ Public Class TestData
                            New NpgsqlParameter("c", Counter), New NpgsqlParameter("s", Supplier), New NpgsqlParameter("d", NpgsqlTypes.NpgsqlDbType.Date) With {.Value = day}))
     End Function
 
+    ''' <summary>Puts the item on the note of that serial; table is grn_item or temp_grn_item.</summary>
+    Public Shared Sub AddItem(ByVal table As String, ByVal serial As Integer, ByVal itemCode As String)
+        Exec("INSERT INTO " & table & " VALUES (@n, @i)", New NpgsqlParameter("n", serial), New NpgsqlParameter("i", itemCode))
+    End Sub
+
     Public Sub Grant(ByVal menuId As String, Optional ByVal addRight As String = "N")
         Exec("INSERT INTO user_menu VALUES (@h, @u, @m, @a)", New NpgsqlParameter("h", Ho), New NpgsqlParameter("u", User),
              New NpgsqlParameter("m", menuId), New NpgsqlParameter("a", addRight))
