@@ -227,9 +227,10 @@ Partial Class PharmacyStore_GRNListView
         End If
     End Sub
     Protected Sub btnCounterChange_ServerChange(sender As Object, e As EventArgs) Handles btnCounterChange.ServerChange
-        ' Rights are reloaded before FillRepeater, which reads Session("StoreCounter").
+        ' Rights are reloaded before the list shown (hdnseltype, as Search takes it) is filled again for
+        ' Session("StoreCounter").
         LoadRights()
-        FillRepeater()
+        btnShow_ServerClick(sender, e)
         EditDelRights()
     End Sub
     Protected Sub rptGRNList_ItemCommand(source As Object, e As RepeaterCommandEventArgs) Handles rptGRNList.ItemCommand

@@ -153,6 +153,13 @@ Public Class PageJobTests
         page.PostBack("", "btnCounterChange", "1")
 
         Assert.That(page.Rows(Grn), [Is].EqualTo({note}))
+
+        Dim tempNote = first.AddTempGrn(Today)
+        shown = page.PostBack("btnTempGRNSearch")
+        page.SignIn(first.Counter, first.User)
+        page.Html = shown
+        page.PostBack("", "btnCounterChange", "2")
+        Assert.That(page.Rows(Temp), [Is].EqualTo({tempNote}), "on the Temporary GRN tab it reloads the temporary list")
     End Sub
 
     <Test>
