@@ -68,7 +68,9 @@ function SetDataTable() {
             .on('change.grnlist', '[id$=txtItemSearch]', function () { $('[id$=hdnItemcode]').val($.trim(this.value)); })
             .on('change.grnlist', '[id$=txtsup]', function () { $('[id$=hdnsucode]').val($.trim(this.value)); })
             .on('click.grnlist', '.btnEdit, .btnEdit1', function () {
-                var editable = $(this).hasClass('btnEdit') && $('[id$=hdnGRNeditRight]').val() !== 'N';
+                // The server titles the button "Click to View" where the user lacks the edit right too; that is read
+                // from the button, as hdnGRNeditRight is not rendered with the temporary list.
+                var editable = $(this).hasClass('btnEdit') && $(this).attr('title') !== 'Click to View';
                 callGrn($(this).attr('data-GrcSlNo'), editable ? 'E' : 'V');
                 return false;
             })
