@@ -77,6 +77,8 @@ Public Class PageJobTests
         Assert.That(page.Has("btnNew"), [Is].False, "Add New follows the Add right on TGRN")
         Assert.That(page.Html, [Does].Contain("class=""NewButton btnEdit"" data-GrcSlNo=""" & open & """"))
         Assert.That(page.Html, [Does].Contain("class=""NewButton btnEdit1"" data-GrcSlNo=""" & closed & """"))
+        Dim rows = Text.RegularExpressions.Regex.Matches(page.Html.Substring(page.Html.IndexOf("tbltempgrnbody")), "<tr>.*?</tr>", Text.RegularExpressions.RegexOptions.Singleline)
+        Assert.That(Text.RegularExpressions.Regex.Matches(rows(1).Value, "<td").Count, [Is].EqualTo(Text.RegularExpressions.Regex.Matches(rows(0).Value, "<th").Count), "a heading over each column")
 
         page.PostBack("btnShow")
         Assert.That(page.Rows(Temp), [Is].EqualTo({open, closed}), "Search keeps to the temporary list")

@@ -193,6 +193,7 @@
                                                         <th style="width: 3%;text-align: center;">#</th>
                                                         <th style="width: 5%;">SL#</th>
                                                         <th style="width: 10%;">GRN Date</th>
+                                                        <th style="width: 15%;">Supplier</th>
                                                         <th style="width: 10%;">Delivery Date</th>
                                                         <th style="width: 15%;">Delivery Note</th>
                                                         <th style="width: 10%;">GRN Amount</th>
