@@ -208,5 +208,7 @@ Public Class PageJobTests
 
         Assert.That(page.Html, [Does].Contain("ShowError('Error','Failed to load List ');"))
         Assert.That(File.ReadAllLines(log).Skip(before).Single(), [Does].Contain("Method : FillRepeater").And.Contain("Invalid To Date"))
+        page.Send("GET", "/App_Data/ErrorLog.txt")
+        Assert.That(page.Status, [Is].EqualTo(Net.HttpStatusCode.NotFound), "the log is not served")
     End Sub
 End Class
