@@ -66,7 +66,7 @@ Partial Class PharmacyStore_GRNListView
         DivContentClaims.Visible = True
         divTempGRNList.Visible = False
         Try
-            Dim dt As New DataTable
+            Dim dt As DataTable
 
             Dim d1 As Date
 
@@ -203,16 +203,12 @@ Partial Class PharmacyStore_GRNListView
     Private Sub LoadRights()
         Dim tmenu As New MenuBLL
         Dim tmenudata As DataTable
-        tmenudata = New DataTable
         tmenudata = tmenu.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "PS", "S", "")
         ViewState("Rights") = tmenudata
     End Sub
 
     Private Sub EditDelRights()
-        Dim tmenu As New MenuBLL
-        Dim tmenudata As New DataTable
-        Dim vschwhere As New StringBuilder
-        Dim vRights As New CAS.Core.UserRightsDto
+        Dim vRights As CAS.Core.UserRightsDto
         Dim UserDAL As New CAS.SqlDataLayer.UserProfileDAL()
         If hdnseltype.Value = "GRN" Then
             vRights = UserDAL.GetUserRightsByUniqueid(Session("UserCode"), "PS", "GRN", Session("HoCode"))
@@ -304,7 +300,7 @@ Partial Class PharmacyStore_GRNListView
     Private Sub LoadTempGRNList()
 
         Try
-            Dim dt As New DataTable
+            Dim dt As DataTable
 
             Dim d1 As Date
 
@@ -418,7 +414,6 @@ Partial Class PharmacyStore_GRNListView
     <System.Web.Services.WebMethod()>
     Public Shared Function PatientNoConvert(ByVal Ptno As String) As String
         Dim pt As New CAS.Domain.PatientBLL
-        Dim PatNo As String = pt.PatientNumberConvert(Ptno.Trim)
-        Return PatNo
+        Return pt.PatientNumberConvert(Ptno.Trim)
     End Function
 End Class
