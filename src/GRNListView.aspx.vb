@@ -92,11 +92,11 @@ Partial Class PharmacyStore_GRNListView
             End If
 
             dt = _storeBLL.GetGRNList(Session("StoreCounter"), d1, d2, hdnItemcode.Value.Trim, txtsearch.Value.Trim, txtgrnno.Value, hdnsucode.Value)
-            Dim CancelNo As New StringBuilder
+            Dim CancelFilter As New StringBuilder
             ' The filter is a DataTable.Select expression and is non-empty only when Cancelled is
             ' checked.
             If radCancelled.Checked = True Then
-                CancelNo.Append(" PUC_CANCEL='Y'")
+                CancelFilter.Append(" PUC_CANCEL='Y'")
                 _genFun.RunScript(Me, "$('.Canceled').addClass('SummaryActive');", True)
             Else
                 _genFun.RunScript(Me, "$('.Total').addClass('SummaryActive');", True)
@@ -109,29 +109,29 @@ Partial Class PharmacyStore_GRNListView
                 hdnGRNId.Value = "grn"
                 LoadRights()
                 Dim dtaccess As DataTable = ViewState("Rights")
-                Dim voidlist() As DataRow = dtaccess.Select("CMENU_UNIQUEID='ALLOW_EDIT_GRN'")
-                If voidlist.Count > 0 Then
+                Dim editRightRows() As DataRow = dtaccess.Select("CMENU_UNIQUEID='ALLOW_EDIT_GRN'")
+                If editRightRows.Count > 0 Then
                     hdnGRNeditRight.Value = "Y"
                 Else
                     hdnGRNeditRight.Value = "N"
                 End If
-                Dim voidPrnlist() As DataRow = dtaccess.Select("CMENU_UNIQUEID='ALLOW_PRINT_GRN'")
-                If voidPrnlist.Count > 0 Then
+                Dim printRightRows() As DataRow = dtaccess.Select("CMENU_UNIQUEID='ALLOW_PRINT_GRN'")
+                If printRightRows.Count > 0 Then
                     hdnGRNPrint.Value = "Y"
                 Else
                     hdnGRNPrint.Value = "N"
                 End If
-                If CancelNo.ToString.Trim.Length > 0 And radTotal.Checked = True Then
-                    rptGRNList.DataSource = dt.Select(CancelNo.ToString.Trim)
+                If CancelFilter.ToString.Trim.Length > 0 And radTotal.Checked = True Then
+                    rptGRNList.DataSource = dt.Select(CancelFilter.ToString.Trim)
                     rptGRNList.DataBind()
                     _genFun.RunScript(Me, "DecimalPlaceRounding();", False)
                     divRpt.Visible = True
                     infodiv.Visible = False
-                ElseIf CancelNo.ToString.Trim.Length > 0 Then
-                    rptGRNList.DataSource = dt.Select(CancelNo.ToString.Trim)
+                ElseIf CancelFilter.ToString.Trim.Length > 0 Then
+                    rptGRNList.DataSource = dt.Select(CancelFilter.ToString.Trim)
                     rptGRNList.DataBind()
                     _genFun.RunScript(Me, "DecimalPlaceRounding();", False)
-                    If dt.Select(CancelNo.ToString.Trim).Count > 0 Then
+                    If dt.Select(CancelFilter.ToString.Trim).Count > 0 Then
                         divRpt.Visible = True
                         infodiv.Visible = False
                     Else
@@ -232,9 +232,9 @@ Partial Class PharmacyStore_GRNListView
     Protected Sub rptGRNList_ItemCommand(source As Object, e As RepeaterCommandEventArgs) Handles rptGRNList.ItemCommand
 
 
-        Dim Crmodule As String = e.CommandName
+        Dim CommandName As String = e.CommandName
 
-        Select Case Crmodule
+        Select Case CommandName
 
             Case "EditRow"
                 ' The trimmed CommandArgument is placed inside a single-quoted script string.
@@ -324,10 +324,10 @@ Partial Class PharmacyStore_GRNListView
 
             dt = New CAS.Domain.PharmacyStoreBLL().GetTempGRNList(Session("StoreCounter"), d1, d2, hdnItemcode.Value.Trim, txtsearch.Value.Trim, txtgrnno.Value, hdnsucode.Value)
 
-            Dim CancelNo As New StringBuilder
+            Dim CancelFilter As New StringBuilder
             If radCancelled.Checked = True Then
                 ' Temporary notes use the GRC_CANCEL column, not PUC_CANCEL.
-                CancelNo.Append(" GRC_CANCEL='Y'")
+                CancelFilter.Append(" GRC_CANCEL='Y'")
                 _genFun.RunScript(Me, "$('.Canceled').addClass('SummaryActive');", True)
             Else
                 _genFun.RunScript(Me, "$('.Total').addClass('SummaryActive');", True)
@@ -340,23 +340,23 @@ Partial Class PharmacyStore_GRNListView
                 Dim dtaccess As DataTable = ViewState("Rights")
                 ' Temporary notes use the same ALLOW_EDIT_GRN right as regular notes; no print
                 ' right is applied to them.
-                Dim voidlist() As DataRow = dtaccess.Select("CMENU_UNIQUEID='ALLOW_EDIT_GRN'")
-                If voidlist.Count > 0 Then
+                Dim editRightRows() As DataRow = dtaccess.Select("CMENU_UNIQUEID='ALLOW_EDIT_GRN'")
+                If editRightRows.Count > 0 Then
                     hdnGRNeditRight.Value = "Y"
                 Else
                     hdnGRNeditRight.Value = "N"
                 End If
-                If CancelNo.ToString.Trim.Length > 0 And radTotal.Checked = True Then
-                    rptTempGRNList.DataSource = dt.Select(CancelNo.ToString.Trim)
+                If CancelFilter.ToString.Trim.Length > 0 And radTotal.Checked = True Then
+                    rptTempGRNList.DataSource = dt.Select(CancelFilter.ToString.Trim)
                     rptTempGRNList.DataBind()
                     _genFun.RunScript(Me, "DecimalPlaceRounding();", False)
                     divRptTempGrn.Visible = True
                     infodiv.Visible = False
-                ElseIf CancelNo.ToString.Trim.Length > 0 Then
-                    rptTempGRNList.DataSource = dt.Select(CancelNo.ToString.Trim)
+                ElseIf CancelFilter.ToString.Trim.Length > 0 Then
+                    rptTempGRNList.DataSource = dt.Select(CancelFilter.ToString.Trim)
                     rptTempGRNList.DataBind()
                     _genFun.RunScript(Me, "DecimalPlaceRounding();", False)
-                    If dt.Select(CancelNo.ToString.Trim).Count > 0 Then
+                    If dt.Select(CancelFilter.ToString.Trim).Count > 0 Then
                         divRptTempGrn.Visible = True
                         infodiv.Visible = False
                     Else
